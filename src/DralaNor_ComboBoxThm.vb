@@ -154,11 +154,11 @@ Partial Public Class DralaNor_ComboBoxThm
         End If
     End Sub
 
-    Private Sub DralaNor_ComboThmSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SelectedIndexChanged
+    Private Sub DralaNor_ComboThmSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThmDralaNor_ComboBox.SelectedIndexChanged
         RaiseEvent SelectedIndexChanged(sender, e)
     End Sub
 
-    Private Sub DralaNor_ComboThmDropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DropDown
+    Private Sub DralaNor_ComboThmDropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThmDralaNor_ComboBox.DropDown
         RaiseEvent DropDown(sender, e)
     End Sub
 

@@ -30,6 +30,8 @@ Partial Public Class DralaNor_DataGridView
     Private Sub DralaNor_DataGridView_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles Me.DataBindingComplete
 
         Me.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+        ' Mono's grid fills its columns only when it is laid out.
+        Me.PerformLayout()
         Dim intCnt As Integer
 
 

@@ -68,7 +68,7 @@ Public Class DralaNor_NumberBoxThm
             Me.Refresh()
             ' With no gradient, the inner box gets a 3D border and its own panel border is
             ' removed. Any gradient gives it a flat single border instead.
-            If oData = Drawing2D.LinearGradientMode.None Then
+            If oData = LinearGradientMode.None Then
                 Me.ThmDralaNor_NumberBoxExt.Borderstyle = BorderStyle.Fixed3D
                 Me.ThmDralaNor_NumberBoxExt.ExtDralaNor_Panel.BorderStyle = BorderStyle.None
             Else
@@ -197,7 +197,7 @@ Public Class DralaNor_NumberBoxThm
         ' A Horizontal theme gradient is never applied here; it becomes None. Only None, Vertical
         ' and the diagonal modes reach the panel.
         If ControlTheme.Gradient = Drawing2D.LinearGradientMode.Horizontal Then
-            GradientMode = Drawing2D.LinearGradientMode.None
+            GradientMode = LinearGradientMode.None
         Else
             GradientMode = ControlTheme.Gradient
         End If
@@ -267,7 +267,7 @@ Public Class DralaNor_NumberBoxThm
         If ControlTheme.Gradient = Drawing2D.LinearGradientMode.Horizontal Then
             ' This writes to the shared theme, so every control created later reads None instead
             ' of Horizontal.
-            ControlTheme.Gradient = Drawing2D.LinearGradientMode.None
+            ControlTheme.Gradient = LinearGradientMode.None
         End If
 
         ' Setting GradientMode here also sets the inner box border before the control loads.

@@ -33,3 +33,16 @@ Public Enum LinearGradientMode
     ''' </summary>
     None = 4
 End Enum
+
+''' <summary>
+''' The shared theme held by globalModule.ControlTheme. Gradient left unset is Horizontal, which the
+''' Thm controls take as no gradient.
+''' </summary>
+Public Class DralaNor_Theme
+    Public Gradient As LinearGradientMode
+    Public PanelColor As Color = SystemColors.Control
+    Public TextBackColor As Color = SystemColors.Control
+    Public TextBackColor2 As Color = SystemColors.Control
+    Public LabelColor As Color = SystemColors.ControlText
+    Public TextFocus As Color = Color.LightYellow
+End Class

@@ -1,0 +1,53 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Puts controls on a shown form and types into them as a user does; keys need Xvfb with a window
+''' manager. Each test class starts from a fresh theme.
+''' </summary>
+Public MustInherit Class UiTest
+    Implements IDisposable
+
+    Protected Form As New Form With {.ClientSize = New Size(600, 400)}
+
+    Protected Sub New()
+        ControlTheme = New DralaNor_Theme
+    End Sub
+
+    Protected Sub Show(ByVal ParamArray controls As Control())
+        Dim top As Integer = 5
+        For Each control As Control In controls
+            control.Location = New Point(5, top)
+            Form.Controls.Add(control)
+            top += control.Height + 5
+        Next
+        Form.Show()
+        Form.Activate()
+        Pump()
+    End Sub
+
+    Protected Shared Sub Pump()
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The keys go through a running message loop, as in a program, where Tab moves focus on.
+    ''' </summary>
+    Protected Shared Sub TypeInto(ByVal control As Control, ByVal keys As String)
+        control.Focus()
+        Pump()
+        Dim loopContext As New ApplicationContext
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub() loopContext.ExitThread()
+        SendKeys.Send(keys)
+        timer.Start()
+        Application.Run(loopContext)
+        timer.Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+    End Sub
+End Class
