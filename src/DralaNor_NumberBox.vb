@@ -182,7 +182,7 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                         If CStr(e.KeyChar) = "." Then
                             If Me.Text = "" Then
                                 e.Handled = True
-                                Me.Text = "0."
+                                MyBase.Text = "0."
                                 Me.SelectionStart = 2
                             End If
                         End If

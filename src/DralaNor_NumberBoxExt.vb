@@ -9,7 +9,7 @@ Partial Public Class DralaNor_NumberBoxExt : Inherits UserControl
     Public Property Multiline() As Boolean
         Get
             ' Code to return the value.
-            If Multiline = True Then
+            If ExtDralaNor_NumberBox.Multiline = True Then
                 ExtDralaNor_NumberBox.ScrollBars = ScrollBars.Both
             Else
                 ExtDralaNor_NumberBox.ScrollBars = ScrollBars.None

@@ -36,4 +36,43 @@ Public Class ComboBoxTests
         combo.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.SelectedIndex = 1
         Assert.Equal(New String() {"2"}, seen)
     End Sub
+
+    <Fact>
+    Public Sub ThmTakesTheThemeAtLoadShowsFocusAndGreysWhenDisabled()
+        ControlTheme.Gradient = LinearGradientMode.Vertical
+        ControlTheme.TextBackColor = Color.White
+        ControlTheme.TextBackColor2 = Color.Khaki
+        ControlTheme.LabelColor = Color.Navy
+        ControlTheme.TextFocus = Color.Yellow
+        Dim combo As New DralaNor_ComboBoxThm With {.LabelText = "Fruit", .DataSource = Fruit(), .DisplayMember = "Name", .ValueMember = "Code"}
+        Dim disabled As New DralaNor_ComboBoxThm With {.Enabled = False}
+        Dim nextBox As New TextBox
+        Show(combo, disabled, nextBox)
+
+        Assert.Equal(LinearGradientMode.Vertical, combo.ThmDralaNor_Panel.GradientMode)
+        Assert.Equal(Color.Khaki, combo.ThmDralaNor_Panel.BackColor2)
+        Assert.Equal(Color.Navy, combo.ThmlblDesc.ForeColor)
+        Assert.Equal(BorderStyle.FixedSingle, combo.ThmDralaNor_ComboBox.ExtDralaNor_Panel.BorderStyle)
+        Assert.Equal(2, combo.Items.Count)
+        combo.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.Focus()
+        Pump()
+        Assert.Equal(Color.Yellow, combo.ThmDralaNor_Panel.BackColor)
+        TypeInto(combo.ThmDralaNor_ComboBox.ExtDralanor_ComboBox, "{ENTER}")
+        Assert.True(nextBox.Focused)
+        Assert.Equal(Color.White, combo.ThmDralaNor_Panel.BackColor)
+
+        Assert.Equal(Color.Gray, disabled.ThmDralaNor_Panel.BackColor)
+        Assert.False(disabled.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ExtFixed3DDocksTheListAndADisabledExtDisablesItsPanel()
+        Dim combo As New DralaNor_ComboBoxExt With {.Borderstyle = BorderStyle.Fixed3D, .Enabled = False}
+        Show(combo)
+
+        Assert.Equal(DockStyle.Fill, combo.ExtDralanor_ComboBox.Dock)
+        Assert.Equal(FlatStyle.System, combo.ExtDralanor_ComboBox.FlatStyle)
+        Assert.False(combo.ExtDralaNor_Panel.Enabled)
+        Assert.False(combo.TabStop)
+    End Sub
 End Class

@@ -2,7 +2,7 @@
 
 ''' <summary>
 ''' Puts controls on a shown form and types into them as a user does; keys need Xvfb with a window
-''' manager. Each test class starts from a fresh theme.
+''' manager. Each test starts from a fresh theme and number formats.
 ''' </summary>
 Public MustInherit Class UiTest
     Implements IDisposable
@@ -11,6 +11,8 @@ Public MustInherit Class UiTest
 
     Protected Sub New()
         ControlTheme = New DralaNor_Theme
+        MimetiaIntegerFormat = "#,##0"
+        MimetiaDecimalFormat = "#,##0.00"
     End Sub
 
     Protected Sub Show(ByVal ParamArray controls As Control())
@@ -46,6 +48,16 @@ Public MustInherit Class UiTest
         Application.Run(loopContext)
         timer.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' Raises a key press on the control as the keyboard does and tells whether it was refused;
+    ''' Mono's SendKeys sends no shifted punctuation.
+    ''' </summary>
+    Protected Shared Function Refuses(ByVal control As Control, ByVal key As Char) As Boolean
+        Dim press As New KeyPressEventArgs(key)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, New Object() {press})
+        Return press.Handled
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
