@@ -39,11 +39,7 @@ Public Class ComboBoxTests
 
     <Fact>
     Public Sub ThmTakesTheThemeAtLoadShowsFocusAndGreysWhenDisabled()
-        ControlTheme.Gradient = LinearGradientMode.Vertical
-        ControlTheme.TextBackColor = Color.White
-        ControlTheme.TextBackColor2 = Color.Khaki
-        ControlTheme.LabelColor = Color.Navy
-        ControlTheme.TextFocus = Color.Yellow
+        UseTheme(LinearGradientMode.Vertical)
         Dim combo As New DralaNor_ComboBoxThm With {.LabelText = "Fruit", .DataSource = Fruit(), .DisplayMember = "Name", .ValueMember = "Code"}
         Dim disabled As New DralaNor_ComboBoxThm With {.Enabled = False}
         Dim nextBox As New TextBox

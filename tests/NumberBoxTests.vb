@@ -89,11 +89,7 @@ Public Class NumberBoxTests
 
     <Fact>
     Public Sub ThmTakesTheThemeAtLoadShowsFocusAndPassesItsSettingsOn()
-        ControlTheme.Gradient = LinearGradientMode.BackwardDiagonal
-        ControlTheme.TextBackColor = Color.White
-        ControlTheme.TextBackColor2 = Color.Khaki
-        ControlTheme.LabelColor = Color.Navy
-        ControlTheme.TextFocus = Color.Yellow
+        UseTheme(LinearGradientMode.BackwardDiagonal)
         Dim thm As New DralaNor_NumberBoxThm With {.LabelText = "Amount", .DataType = "decimal", .DecimalPoint = 1}
         Dim nextBox As New TextBox
         Dim disabled As New DralaNor_NumberBoxThm With {.Enabled = False}

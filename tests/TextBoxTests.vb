@@ -61,11 +61,7 @@ Public Class TextBoxTests
 
     <Fact>
     Public Sub ThmTakesTheThemeAtLoadAndShowsFocus()
-        ControlTheme.Gradient = LinearGradientMode.ForwardDiagonal
-        ControlTheme.TextBackColor = Color.White
-        ControlTheme.TextBackColor2 = Color.Khaki
-        ControlTheme.LabelColor = Color.Navy
-        ControlTheme.TextFocus = Color.Yellow
+        UseTheme(LinearGradientMode.ForwardDiagonal)
         Dim thm As New DralaNor_TextboxThm With {.LabelText = "Price", .DataType = "decimal", .DecimalPoint = 1}
         Dim nextBox As New TextBox
         Show(nextBox, thm)

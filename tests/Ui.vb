@@ -15,6 +15,17 @@ Public MustInherit Class UiTest
         MimetiaDecimalFormat = "#,##0.00"
     End Sub
 
+    ''' <summary>
+    ''' A theme with a gradient: White to Khaki, Navy captions and Yellow focus.
+    ''' </summary>
+    Protected Shared Sub UseTheme(ByVal gradient As LinearGradientMode)
+        ControlTheme.Gradient = gradient
+        ControlTheme.TextBackColor = Color.White
+        ControlTheme.TextBackColor2 = Color.Khaki
+        ControlTheme.LabelColor = Color.Navy
+        ControlTheme.TextFocus = Color.Yellow
+    End Sub
+
     Protected Sub Show(ByVal ParamArray controls As Control())
         Dim top As Integer = 5
         For Each control As Control In controls
