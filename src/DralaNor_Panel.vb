@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 ''' <summary>
 ''' Panel with rounded corners, filled with a BackColor to BackColor2 gradient and outlined in
 ''' BorderColor. Outside the rounded shape the parent shows through.
@@ -94,10 +92,10 @@ Public Class DralaNor_Panel
     ''' The client area with the corners named by CurveMode rounded; an arc is at most as large as
     ''' the shorter side.
     ''' </summary>
-    Private Function GetShape() As GraphicsPath
+    Private Function GetShape() As Drawing2D.GraphicsPath
         Dim rect As New Rectangle(0, 0, ClientSize.Width - 1, ClientSize.Height - 1)
         Dim size As Integer = Math.Min(mCurvature, Math.Min(rect.Width, rect.Height))
-        Dim shape As New GraphicsPath
+        Dim shape As New Drawing2D.GraphicsPath
         If size <= 0 Then
             shape.AddRectangle(rect)
             Return shape
@@ -114,7 +112,7 @@ Public Class DralaNor_Panel
     Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
         ' The parent paints the whole area first, so it shows outside the shape.
         If Parent IsNot Nothing Then
-            Dim state As GraphicsState = e.Graphics.Save()
+            Dim state As Drawing2D.GraphicsState = e.Graphics.Save()
             e.Graphics.TranslateTransform(-Left, -Top)
             Dim parentArgs As New PaintEventArgs(e.Graphics, Bounds)
             InvokePaintBackground(Parent, parentArgs)
@@ -122,14 +120,14 @@ Public Class DralaNor_Panel
             e.Graphics.Restore(state)
         End If
 
-        e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
-        Using shape As GraphicsPath = GetShape()
+        e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Using shape As Drawing2D.GraphicsPath = GetShape()
             ' Horizontal to BackwardDiagonal have the values of Drawing2D's own modes.
             Dim fill As Brush
             If mGradientMode = LinearGradientMode.None Then
                 fill = New SolidBrush(BackColor)
             Else
-                fill = New LinearGradientBrush(ClientRectangle, BackColor, mBackColor2, CType(mGradientMode, System.Drawing.Drawing2D.LinearGradientMode))
+                fill = New Drawing2D.LinearGradientBrush(ClientRectangle, BackColor, mBackColor2, CType(mGradientMode, System.Drawing.Drawing2D.LinearGradientMode))
             End If
             e.Graphics.FillPath(fill, shape)
             fill.Dispose()

@@ -31,10 +31,14 @@ Public Class ComboBoxTests
         Dim combo As New DralaNor_ComboBoxThm With {.DataSource = Fruit(), .DisplayMember = "Name", .ValueMember = "Code"}
         Dim seen As New List(Of String)
         AddHandler combo.SelectedIndexChanged, Sub() seen.Add(combo.SelectedValue)
+        AddHandler combo.DropDown, Sub() seen.Add("dropped")
         Show(combo)
 
         combo.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.SelectedIndex = 1
         Assert.Equal(New String() {"2"}, seen)
+        combo.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.DroppedDown = True
+        combo.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.DroppedDown = False
+        Assert.Equal(New String() {"2", "dropped"}, seen)
     End Sub
 
     <Fact>
