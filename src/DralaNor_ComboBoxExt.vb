@@ -30,11 +30,13 @@ Public Class DralaNor_ComboBoxExt
             Borderstyle = ExtDralaNor_Panel.BorderStyle
         End Get
         Set(ByVal Value As System.Windows.Forms.BorderStyle)
-            ' Fixed3D switches the list to system drawing and docks it to fill the panel, leaving
-            ' the inset layout used by the other styles.
+            ' Fixed3D switches the list to system drawing and docks it to fill the panel; the
+            ' other styles switch it back to flat drawing and the inset layout.
             If Value = System.Windows.Forms.BorderStyle.Fixed3D Then
                 Call NonGradientResize()
             Else
+                ExtDralanor_ComboBox.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+                ExtDralanor_ComboBox.Dock = DockStyle.None
                 ' The layout runs before the new style is assigned, so it uses the panel's current
                 ' display rectangle, and the panel background is forced to white.
                 Call DralaNor_ComboBoxExt_Resize(Nothing, Nothing)
@@ -255,22 +257,24 @@ Public Class DralaNor_ComboBoxExt
             Return mblnEnabled
         End Get
         Set(ByVal Value As Boolean)
-            ' Me.Enabled below calls this same shadowing property, so the static flag makes that
-            ' nested call exit at once instead of recursing.
+            ' The static flag makes a nested call to this property exit at once.
             Static lock As Boolean
 
             If lock Then Exit Property
             lock = True
 
             mblnEnabled = Value
-            Me.Enabled = mblnEnabled
+            MyBase.Enabled = mblnEnabled
 
             ' Disabling also disables the inner panel, removes the tab stop and re-runs the
-            ' layout.
+            ' layout; enabling gives the panel and the tab stop back.
             If Not mblnEnabled Then
                 Me.TabStop = False
                 Me.ExtDralaNor_Panel.Enabled = False
                 Call DralaNor_ComboBoxExt_Resize(Nothing, Nothing)
+            Else
+                Me.TabStop = True
+                Me.ExtDralaNor_Panel.Enabled = True
             End If
 
             Invalidate()

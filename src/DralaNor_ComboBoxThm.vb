@@ -47,7 +47,7 @@ Partial Public Class DralaNor_ComboBoxThm
             Me.ThmDralaNor_ComboBox.Height = Me.ThmDralaNor_Panel.Height - 5
         Else
 
-            Me.ThmDralaNor_Panel.Height = Me.ThmDralaNor_Panel.Height - 4
+            Me.ThmDralaNor_Panel.Height = Me.Height - 4
             Me.ThmlblDesc.Location = New Point(Me.ThmDralaNor_Panel.DisplayRectangle.X + 18, Me.ThmDralaNor_Panel.DisplayRectangle.Y + 4)
             Me.ThmDralaNor_ComboBox.Location = New System.Drawing.Point(Me.ThmlblDesc.DisplayRectangle.X + Me.ThmlblDesc.Width + 50, Me.ThmDralaNor_Panel.DisplayRectangle.Y + 2)
             Me.ThmDralaNor_ComboBox.Width = Me.ThmDralaNor_Panel.Width - Me.ThmlblDesc.Width - 53
@@ -119,9 +119,9 @@ Partial Public Class DralaNor_ComboBoxThm
             Me.ThmDralaNor_ComboBox.Height = Me.ThmDralaNor_Panel.Height - 5
         Else
 
-            ' Each pass takes 4 pixels off the panel height before the combo height is derived
+            ' The panel is 4 pixels shorter than the control, and the combo height is derived
             ' from it.
-            Me.ThmDralaNor_Panel.Height = Me.ThmDralaNor_Panel.Height - 4
+            Me.ThmDralaNor_Panel.Height = Me.Height - 4
             Me.ThmlblDesc.Location = New Point(Me.ThmDralaNor_Panel.DisplayRectangle.X + 20, Me.ThmDralaNor_Panel.DisplayRectangle.Y + 4)
             Me.ThmDralaNor_ComboBox.Location = New System.Drawing.Point(Me.ThmlblDesc.DisplayRectangle.X + Me.ThmlblDesc.Width + 50, Me.ThmDralaNor_Panel.DisplayRectangle.Y + 2)
             ' Example: 268 - 106 - 53 = 109 wide; a panel 33 high reduced to 29 gives a combo 24
@@ -329,8 +329,7 @@ Partial Public Class DralaNor_ComboBoxThm
             Return Me.mblnEnabled
         End Get
         Set(ByVal Value As Boolean)
-            ' Me.Enabled below names this same property; this per-instance flag makes that nested
-            ' call exit at once instead of recursing.
+            ' This per-instance flag makes a nested call to this property exit at once.
             Static isAlreadyRunning As Boolean
 
             If isAlreadyRunning = True Then
@@ -339,14 +338,18 @@ Partial Public Class DralaNor_ComboBoxThm
             isAlreadyRunning = True
 
             Me.mblnEnabled = Value
-            Me.Enabled = Me.mblnEnabled
-            ' Only disabling changes colour, tab stop and the inner combo; setting True updates
-            ' the flag alone.
+            MyBase.Enabled = Me.mblnEnabled
+            ' Disabling greys the panel, removes the tab stop and disables the inner combo;
+            ' enabling gives back the theme colour, the tab stop and the combo.
             If Me.mblnEnabled = False Then
                 Me.ThmDralaNor_Panel.BackColor = Color.Gray
                 Me.Refresh()
                 Me.TabStop = False
                 Me.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.Enabled = False
+            Else
+                Me.ThmDralaNor_Panel.BackColor = ControlTheme.TextBackColor
+                Me.TabStop = True
+                Me.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.Enabled = True
             End If
 
             Me.Invalidate()
@@ -366,12 +369,12 @@ Partial Public Class DralaNor_ComboBoxThm
         Me.InitializeComponent()
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
+        ' A Horizontal theme gives this control no gradient; the shared theme is left as it is.
         If ControlTheme.Gradient = LinearGradientMode.Horizontal Then
-            ' This changes ControlTheme.Gradient itself, not just this control, so the Horizontal
-            ' checks in Load, HandleCreated and Resize see None afterwards unless it is set again.
-            ControlTheme.Gradient = LinearGradientMode.None
+            Me.GradientMode = LinearGradientMode.None
+        Else
+            Me.GradientMode = ControlTheme.Gradient
         End If
-        Me.GradientMode = ControlTheme.Gradient
     End Sub
 
 End Class

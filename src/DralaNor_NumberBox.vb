@@ -175,7 +175,7 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                             Exit Sub
                         End If
                     End If
-                    If ((Char.IsDigit(e.KeyChar) Or (CStr(e.KeyChar) = "."))) Then
+                    If ((Char.IsDigit(e.KeyChar) Or (CStr(e.KeyChar) = ".") Or (CStr(e.KeyChar) = "-"))) Then
                         ' Typing "." into an empty decimal box writes "0." and puts the caret
                         ' after the point. The key itself is discarded so the point is not
                         ' doubled.
@@ -188,12 +188,13 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                         End If
 
                         ' This limits the number of decimal places, and it applies only when the
-                        ' caret is after the point. For example, with "12.34" and DecimalPoint 2,
-                        ' 5 - 3 = 2 >= 2, so the digit is rejected. Digits typed before the point
-                        ' are still accepted.
+                        ' caret is after the point; selected digits, which the key replaces, do
+                        ' not count. For example, with "12.34" and DecimalPoint 2, 5 - 0 - 3 = 2
+                        ' >= 2, so the digit is rejected. Digits typed before the point are still
+                        ' accepted.
                         If (Me.Text.IndexOf(".") > 0) Then
                             If (Me.SelectionStart >= (Me.Text.IndexOf(".") + 1)) Then
-                                If (Me.TextLength - (Me.Text.IndexOf(".") + 1)) >= intDecimalPoint Then
+                                If (Me.TextLength - Me.SelectionLength - (Me.Text.IndexOf(".") + 1)) >= intDecimalPoint Then
                                     e.Handled = True
                                 End If
                             End If
@@ -233,15 +234,18 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                         Case Else
                             Dim strTmp As String
                             ' If the parsed number's string form is longer than 12 characters, the
-                            ' whole value resets to 0. For example, 1234567890123 has 13
-                            ' characters.
-                            strTmp = CDbl(objbox.Text)
+                            ' whole value resets to 0 and the key is refused. For example,
+                            ' 1234567890123 has 13 characters. A lone "." or "-" counts as 0.
+                            strTmp = If(IsNumeric(objbox.Text), CDbl(objbox.Text), 0)
                             If strTmp.Length > 12 Then
                                 Text = "0"
+                                e.Handled = True
                             End If
                     End Select
                 Else
+                    ' An empty box becomes 0, selected so that the key replaces it.
                     Text = "0"
+                    objbox.SelectAll()
                 End If
             End If
         End If

@@ -62,7 +62,7 @@ Partial Public Class DralaNor_NumberBoxExt : Inherits UserControl
 
     ''' <summary>
     ''' The style value is stored on the panel. Fixed3D gives the inner box its own 3D border and
-    ''' docks it to fill the panel.
+    ''' docks it to fill the panel; any other style takes both away again.
     ''' </summary>
     <Category("DralaNor_Custom"), _
      Description("Set the border style.")> _
@@ -75,6 +75,8 @@ Partial Public Class DralaNor_NumberBoxExt : Inherits UserControl
             If Value = System.Windows.Forms.BorderStyle.Fixed3D Then
                 Call NonGradientResize()
             Else
+                Me.ExtDralaNor_NumberBox.Dock = DockStyle.None
+                Me.ExtDralaNor_NumberBox.BorderStyle = System.Windows.Forms.BorderStyle.None
                 Call DralaNor_NumberBoxExt_Resize(Nothing, Nothing)
                 ExtDralaNor_Panel.BackColor = Color.White
                 Me.Refresh()
@@ -87,15 +89,16 @@ Partial Public Class DralaNor_NumberBoxExt : Inherits UserControl
 
     ''' <summary>
     ''' The inner box is placed inside the panel, 10 px in from the left and 4 px down. It is 20 px
-    ''' narrower than the panel, so a panel 158 wide gives a box 138 wide.
+    ''' narrower and 8 px lower than the panel, so a panel 158 wide gives a box 138 wide. The panel
+    ''' is white behind it, and clear behind a Fixed3D box, which fills it.
     ''' </summary>
     Private Sub DralaNor_NumberBoxExt_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         Me.ExtDralaNor_NumberBox.Location = New Point(Me.ExtDralaNor_Panel.DisplayRectangle.X + 10, Me.ExtDralaNor_Panel.DisplayRectangle.Y + 4)
         Me.ExtDralaNor_NumberBox.Width = Me.ExtDralaNor_Panel.Width - 20
-        Me.ExtDralaNor_NumberBox.Height = Me.ExtDralaNor_Panel.Height - 20
+        Me.ExtDralaNor_NumberBox.Height = Me.ExtDralaNor_Panel.Height - 8
 
-        If Borderstyle = System.Windows.Forms.BorderStyle.Fixed3D Then
+        If Borderstyle <> System.Windows.Forms.BorderStyle.Fixed3D Then
             ExtDralaNor_Panel.BackColor = Color.White
         Else
             ExtDralaNor_Panel.BackColor = Color.Transparent

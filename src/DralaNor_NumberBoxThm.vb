@@ -167,7 +167,7 @@ Public Class DralaNor_NumberBoxThm
         End Get
         Set(ByVal Value As Boolean)
             If Value = False Then
-                Me.ThmDralaNor_NumberBoxExt.ExtDralaNor_NumberBox.Text = True
+                Me.ThmDralaNor_NumberBoxExt.ExtDralaNor_NumberBox.Text = Me.Text
                 Me.ThmDralaNor_NumberBoxExt.ExtDralaNor_NumberBox.Enabled = False
             Else
                 Me.ThmDralaNor_NumberBoxExt.ExtDralaNor_NumberBox.Enabled = True
@@ -215,10 +215,9 @@ Public Class DralaNor_NumberBoxThm
         ' than the panel less the caption. For example, a panel 306 wide with a caption 106 wide
         ' gives a box at x 136 that is 165 wide.
         Me.ThmlblDesc.Location = New Point(ThmDralaNor_Panel.DisplayRectangle.X + 20, ThmDralaNor_Panel.DisplayRectangle.Y + 4)
-        ' An empty caption disposes the label rather than hiding it, and the box then spans the
-        ' panel less 5 px.
+        ' An empty caption hides the label, and the box then spans the panel less 5 px.
         If ThmlblDesc.Text = "" Then
-            Me.ThmlblDesc.Dispose()
+            Me.ThmlblDesc.Visible = False
             Me.ThmDralaNor_NumberBoxExt.Location = New Point(ThmDralaNor_Panel.DisplayRectangle.X + 3, ThmDralaNor_Panel.DisplayRectangle.Y + 2)
             Me.ThmDralaNor_NumberBoxExt.Width = ThmDralaNor_Panel.Width - 5
         Else
@@ -233,10 +232,11 @@ Public Class DralaNor_NumberBoxThm
         ' 5,5 instead of 3,2.
         Me.ThmlblDesc.Location = New Point(ThmDralaNor_Panel.DisplayRectangle.X + 20, ThmDralaNor_Panel.DisplayRectangle.Y + 4)
         If ThmlblDesc.Text = "" Then
-            Me.ThmlblDesc.Dispose()
+            Me.ThmlblDesc.Visible = False
             Me.ThmDralaNor_NumberBoxExt.Location = New Point(ThmDralaNor_Panel.DisplayRectangle.X + 5, ThmDralaNor_Panel.DisplayRectangle.Y + 5)
             Me.ThmDralaNor_NumberBoxExt.Width = ThmDralaNor_Panel.Width - 5
         Else
+            Me.ThmlblDesc.Visible = True
             Me.ThmDralaNor_NumberBoxExt.Location = New Point(ThmlblDesc.DisplayRectangle.X + ThmlblDesc.Width + 30, ThmDralaNor_Panel.DisplayRectangle.Y + 2)
             Me.ThmDralaNor_NumberBoxExt.Width = ThmDralaNor_Panel.Width - ThmlblDesc.Width - 35
         End If
@@ -264,14 +264,13 @@ Public Class DralaNor_NumberBoxThm
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
+        ' Setting GradientMode here also sets the inner box border before the control loads. A
+        ' Horizontal theme gives this control no gradient; the shared theme is left as it is.
         If ControlTheme.Gradient = Drawing2D.LinearGradientMode.Horizontal Then
-            ' This writes to the shared theme, so every control created later reads None instead
-            ' of Horizontal.
-            ControlTheme.Gradient = LinearGradientMode.None
+            Me.GradientMode = LinearGradientMode.None
+        Else
+            Me.GradientMode = ControlTheme.Gradient
         End If
-
-        ' Setting GradientMode here also sets the inner box border before the control loads.
-        Me.GradientMode = ControlTheme.Gradient
     End Sub
 
 

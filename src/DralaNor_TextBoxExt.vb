@@ -81,6 +81,7 @@ Public Class DralaNor_TextBoxExt
 
             'This code will set the control .net recognizable name.
             ExtDralanor_TextBox.Name = Value
+            MyBase.Name = Value
         End Set
     End Property
 
@@ -117,11 +118,12 @@ Public Class DralaNor_TextBoxExt
         Set(ByVal Value As Integer)
 
             If Value = 2 Then
-                ' The docking and 3D border set here stay in place; nothing here undoes them when
-                ' another value is set later.
+                ' The docking and 3D border set here are taken away again by any other value.
                 Me.NonGradientResize()
             Else
-
+                Me.ExtDralanor_TextBox.Dock = DockStyle.None
+                Me.ExtDralanor_TextBox.BorderStyle = Windows.Forms.BorderStyle.None
+                Me.ExtDralanor_TextBox.Location = New System.Drawing.Point(8, 4)
                 ExtDralaNor_Panel.BackColor = Color.White
                 Me.Refresh()
             End If

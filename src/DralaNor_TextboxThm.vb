@@ -234,6 +234,7 @@ Public Class DralaNor_TextboxThm
         Set(ByVal Value As String)
 
             Me.ThmDralaNor_TextboxExt.ExtDralanor_TextBox.Name = Value
+            MyBase.Name = Value
         End Set
     End Property
 
@@ -308,13 +309,12 @@ Public Class DralaNor_TextboxThm
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
+        ' A Horizontal theme gives this control no gradient; the shared theme is left as it is.
         If globalModule.ControlTheme.Gradient = LinearGradientMode.Horizontal Then
-            ' This writes to the shared theme, so every later reader of ControlTheme.Gradient sees
-            ' None instead of Horizontal.
-            globalModule.ControlTheme.Gradient = LinearGradientMode.None
+            Me.GradientMode = LinearGradientMode.None
+        Else
+            Me.GradientMode = globalModule.ControlTheme.Gradient
         End If
-
-        Me.GradientMode = globalModule.ControlTheme.Gradient
 
     End Sub
 End Class

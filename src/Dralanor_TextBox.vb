@@ -64,20 +64,21 @@ Public Class Dralanor_TextBox
             If strDataType IsNot Nothing Then
                 Select Case strDataType.ToLower()
                     Case "decimal"
-                        If e.KeyChar = "." AndAlso Me.Text.IndexOf(".") > 0 Then
+                        If e.KeyChar = "." AndAlso Me.Text.IndexOf(".") > 0 AndAlso Me.SelectedText.IndexOf(".") < 0 Then
                             e.Handled = True : Exit Sub
                         ElseIf Char.IsDigit(e.KeyChar) OrElse e.KeyChar = "." Then
-                            ' A leading "." is swallowed and replaced by "0.", with the caret
-                            ' after the point.
-                            If e.KeyChar = "." AndAlso Me.Text = "" Then
+                            ' A "." into an empty box, or one that replaces all of its text, is
+                            ' swallowed and replaced by "0.", with the caret after the point.
+                            If e.KeyChar = "." AndAlso Me.Text = Me.SelectedText Then
                                 e.Handled = True
                                 Me.Text = "0."
                                 Me.SelectionStart = 2
                             End If
-                            ' This caps digits after the point at DecimalPoint. For example, with
-                            ' a cap of 2, text "1.25" and the caret after the point, 4 - 2 = 2 >=
-                            ' 2, so the key is refused.
-                            If (Me.Text.IndexOf(".") > 0) AndAlso (Me.SelectionStart >= Me.Text.IndexOf(".") + 1) AndAlso ((Me.TextLength - (Me.Text.IndexOf(".") + 1)) >= intDecimalPoint) Then e.Handled = True
+                            ' This caps digits after the point at DecimalPoint; selected digits,
+                            ' which the key replaces, do not count. For example, with a cap of 2,
+                            ' text "1.25" and the caret after the point, 4 - 0 - 2 = 2 >= 2, so
+                            ' the key is refused.
+                            If (Me.Text.IndexOf(".") > 0) AndAlso (Me.SelectionStart >= Me.Text.IndexOf(".") + 1) AndAlso ((Me.TextLength - Me.SelectionLength - (Me.Text.IndexOf(".") + 1)) >= intDecimalPoint) Then e.Handled = True
                         Else
                             e.Handled = True
                         End If

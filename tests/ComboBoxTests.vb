@@ -63,6 +63,10 @@ Public Class ComboBoxTests
 
         Assert.Equal(Color.Gray, disabled.ThmDralaNor_Panel.BackColor)
         Assert.False(disabled.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.Enabled)
+        disabled.Enabled = True
+        Assert.Equal(Color.White, disabled.ThmDralaNor_Panel.BackColor)
+        Assert.True(disabled.ThmDralaNor_ComboBox.ExtDralanor_ComboBox.Enabled)
+        Assert.True(CType(disabled, Control).Enabled AndAlso disabled.TabStop)
     End Sub
 
     <Fact>
@@ -74,5 +78,7 @@ Public Class ComboBoxTests
         Assert.Equal(FlatStyle.System, combo.ExtDralanor_ComboBox.FlatStyle)
         Assert.False(combo.ExtDralaNor_Panel.Enabled)
         Assert.False(combo.TabStop)
+        combo.Enabled = True
+        Assert.True(combo.ExtDralaNor_Panel.Enabled AndAlso combo.TabStop)
     End Sub
 End Class

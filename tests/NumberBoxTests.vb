@@ -27,11 +27,20 @@ Public Class NumberBoxTests
 
         TypeInto(integerBox, "-12-a.3{BACKSPACE}4")
         Assert.Equal("-124", integerBox.Text)
+        ' A key typed into an emptied box is the new value.
+        TypeInto(integerBox, "{BACKSPACE}{BACKSPACE}{BACKSPACE}{BACKSPACE}5")
+        Assert.Equal("5", integerBox.Text)
         ' The first key clears the selected "0.00"; a first point then gives "0.".
-        TypeInto(decimalBox, "{BACKSPACE}-.5.67")
+        TypeInto(decimalBox, "{BACKSPACE}.5.67")
         Assert.Equal("0.5", decimalBox.Text)
         TypeInto(decimalBox, "{HOME}9")
         Assert.Equal("90.5", decimalBox.Text)
+        ' A point left alone by deleting the digits around it takes a minus and a digit.
+        decimalBox.Select(3, 1)
+        TypeInto(decimalBox, "{BACKSPACE}")
+        decimalBox.Select(0, 2)
+        TypeInto(decimalBox, "{BACKSPACE}-7")
+        Assert.Equal("-7.", decimalBox.Text)
     End Sub
 
     <Fact>
@@ -41,9 +50,9 @@ Public Class NumberBoxTests
 
         TypeInto(box, "1234567890123")
         Assert.Equal("1234567890123", box.Text)
-        ' The value is checked before the key is added, so the key then follows the 0.
+        ' The value is checked before the key is added; it resets to 0 and the key is refused.
         TypeInto(box, "{END}4")
-        Assert.Equal("40", box.Text)
+        Assert.Equal("0", box.Text)
     End Sub
 
     <Fact>
@@ -106,6 +115,8 @@ Public Class NumberBoxTests
         Assert.Equal(Color.Yellow, thm.BackColor)
         TypeInto(thm.ThmDralaNor_NumberBoxExt.ExtDralaNor_NumberBox, "{ENTER}")
         Assert.Equal(Color.White, thm.BackColor)
+        Assert.Equal("3.20", thm.Text)
+        thm.Enabled = False
         Assert.Equal("3.20", thm.Text)
         Assert.False(disabled.Enabled)
     End Sub

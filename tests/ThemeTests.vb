@@ -20,7 +20,7 @@ Public Class ThemeTests
     <Fact>
     Public Sub AnUnsetGradientGivesEveryThmControlNoGradientAndA3DBox()
         Dim text As New DralaNor_TextboxThm
-        Assert.Equal(LinearGradientMode.None, ControlTheme.Gradient)
+        Assert.Equal(LinearGradientMode.Horizontal, ControlTheme.Gradient)
         Dim number As New DralaNor_NumberBoxThm
         Dim combo As New DralaNor_ComboBoxThm
         Show(text, number, combo)
