@@ -77,7 +77,7 @@ Public Class DralaNor_ComboBoxExt
         RaiseEvent SelectedIndexChanged(sender, e)
     End Sub
 
-    Private Sub DralaNor_ComboThmDropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtDralanor_ComboBox.DropDown
+    Private Sub DralaNor_ComboBoxExtDropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtDralanor_ComboBox.DropDown
         ' As with SelectedIndexChanged, the sender is the inner combo box.
         RaiseEvent DropDown(sender, e)
     End Sub

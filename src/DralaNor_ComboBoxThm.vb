@@ -137,7 +137,7 @@ Partial Public Class DralaNor_ComboBoxThm
     ''' Only tab-stop controls highlight; disabling clears TabStop, so a disabled control keeps its
     ''' gray.
     ''' </summary>
-    Private Sub DralaNor_NumberBoxThm_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub DralaNor_ComboThm_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
         If Me.TabStop = True Then
             Me.ThmDralaNor_Panel.BackColor = ControlTheme.TextFocus
             Me.Refresh()

@@ -196,7 +196,7 @@ Public Class DralaNor_NumberBoxThm
     Private Sub DralaNor_NumberBoxThm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A Horizontal theme gradient is never applied here; it becomes None. Only None, Vertical
         ' and the diagonal modes reach the panel.
-        If ControlTheme.Gradient = Drawing2D.LinearGradientMode.Horizontal Then
+        If ControlTheme.Gradient = LinearGradientMode.Horizontal Then
             GradientMode = LinearGradientMode.None
         Else
             GradientMode = ControlTheme.Gradient
@@ -266,7 +266,7 @@ Public Class DralaNor_NumberBoxThm
         ' Add any initialization after the InitializeComponent() call.
         ' Setting GradientMode here also sets the inner box border before the control loads. A
         ' Horizontal theme gives this control no gradient; the shared theme is left as it is.
-        If ControlTheme.Gradient = Drawing2D.LinearGradientMode.Horizontal Then
+        If ControlTheme.Gradient = LinearGradientMode.Horizontal Then
             Me.GradientMode = LinearGradientMode.None
         Else
             Me.GradientMode = ControlTheme.Gradient
