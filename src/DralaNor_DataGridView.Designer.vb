@@ -16,7 +16,7 @@ Partial Class DralaNor_DataGridView
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Me.AlternatingRowsDefaultCellStyle.BackColor = CType(MimetiaAlternateColor, Color)
+        Me.AlternatingRowsDefaultCellStyle.BackColor = MimetiaAlternateColor
         Me.AllowUserToResizeRows = False
         Me.AllowUserToResizeColumns = False
         Me.AllowUserToAddRows = False

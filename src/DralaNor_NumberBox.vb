@@ -119,8 +119,7 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
     Private Sub Dralanor_Numberbox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
 
         If Len(sender.Text) > 0 Then
-            Dim autosel As TextBox = CType(sender, TextBox)
-            autosel.SelectAll()
+            Me.SelectAll()
         End If
 
         BackColor = MimetiaFocusColour
@@ -139,24 +138,20 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
     ''' </summary>
     Private Sub Dralanor_Numberbox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
-        Dim objbox As System.Windows.Forms.TextBox = CType(sender, TextBox)
-        Dim char1 As Char
-        char1 = e.KeyChar
-
         ' A digit is kept only if the current text with that digit added still parses as a number.
         If IsNumeric(e.KeyChar) = True And CStr(e.KeyChar) <> "-" Then
-            e.Handled = IIf(IsNumeric(objbox.Text & CStr(e.KeyChar)), False, True)
+            e.Handled = IIf(IsNumeric(Me.Text & CStr(e.KeyChar)), False, True)
         ElseIf CStr(e.KeyChar) = "." Then
-            If InStr(objbox.Text, CStr(e.KeyChar), CompareMethod.Text) > 0 Then
+            If InStr(Me.Text, CStr(e.KeyChar), CompareMethod.Text) > 0 Then
                 e.Handled = True
             End If
-            If objbox.Text = "." Or IsNumeric(objbox.Text & CStr(e.KeyChar)) Then
+            If Me.Text = "." Or IsNumeric(Me.Text & CStr(e.KeyChar)) Then
             Else
                 e.Handled = True
             End If
         ElseIf CStr(e.KeyChar) = "-" Then
             ' A minus sign is allowed only at position 0, and only once.
-            If objbox.SelectionStart <> 0 Or Strings.Left(objbox.Text, 1) = "-" Then
+            If Me.SelectionStart <> 0 Or Strings.Left(Me.Text, 1) = "-" Then
                 e.Handled = True
             End If
         Else
@@ -207,7 +202,7 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                 ElseIf strDataType.ToLower = "integer" Then
                     If Not (Char.IsDigit(e.KeyChar)) Then
                         If CStr(e.KeyChar) = "-" Then
-                            If objbox.SelectionStart <> 0 Or Strings.Left(objbox.Text, 1) = "-" Then
+                            If Me.SelectionStart <> 0 Or Strings.Left(Me.Text, 1) = "-" Then
                                 e.Handled = True
                             End If
                         Else
@@ -225,9 +220,9 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
         If Asc(e.KeyChar) <> Keys.Back Then
             ' These checks see the text as it was before the accepted key is added.
             If e.Handled = False Then
-                If Not objbox.Text = Nothing Then
+                If Not Me.Text = Nothing Then
                     Dim strText As String
-                    strText = Trim(objbox.Text)
+                    strText = Trim(Me.Text)
                     Select Case strText(0)
                         Case ","
                             Text = "0"
@@ -236,7 +231,7 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                             ' If the parsed number's string form is longer than 12 characters, the
                             ' whole value resets to 0 and the key is refused. For example,
                             ' 1234567890123 has 13 characters. A lone "." or "-" counts as 0.
-                            strTmp = If(IsNumeric(objbox.Text), CDbl(objbox.Text), 0)
+                            strTmp = If(IsNumeric(Me.Text), CDbl(Me.Text), 0)
                             If strTmp.Length > 12 Then
                                 Text = "0"
                                 e.Handled = True
@@ -245,7 +240,7 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
                 Else
                     ' An empty box becomes 0, selected so that the key replaces it.
                     Text = "0"
-                    objbox.SelectAll()
+                    Me.SelectAll()
                 End If
             End If
         End If
@@ -273,11 +268,10 @@ Partial Public Class DralaNor_NumberBox : Inherits TextBox
         Try
             Dim ValueHolder As Double
             If Len(sender.Text) > 0 Then
-                Dim autosel As TextBox = CType(sender, TextBox)
-                autosel.SelectAll()
+                Me.SelectAll()
 
-                If autosel.Text = "-" Then
-                    autosel.Text = "0"
+                If Me.Text = "-" Then
+                    Me.Text = "0"
                 End If
 
                 If DataType = "integer" Then

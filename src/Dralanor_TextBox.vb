@@ -41,11 +41,9 @@ Public Class Dralanor_TextBox
     End Property
 
     Private Sub Dralanor_TextBox_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.GotFocus
-        Dim tb As System.Windows.Forms.TextBox
         ' The text is selected only when there is some, so typing replaces the whole value.
         If Len(sender.Text) > 0 Then
-            tb = CType(sender, System.Windows.Forms.TextBox)
-            tb.SelectAll()
+            Me.SelectAll()
         End If
         Me.BackColor = FinmergeFocusColour
     End Sub
@@ -90,7 +88,7 @@ Public Class Dralanor_TextBox
                 End Select
             End If
             ' Runs after the type check and can only add refusals.
-            txtStringValidate(e, CStr(sender.Name))
+            txtStringValidate(e, Me.Name)
         End If
     End Sub
 
