@@ -117,7 +117,7 @@ Public Class DralaNor_TextBoxExt
         End Get
         Set(ByVal Value As Integer)
 
-            If Value = 2 Then
+            If Value = Windows.Forms.BorderStyle.Fixed3D Then
                 ' The docking and 3D border set here are taken away again by any other value.
                 Me.NonGradientResize()
             Else

@@ -41,7 +41,7 @@ Partial Class DralaNor_TextboxThm
         'ThmDralaNor_TextboxExt
         '
         Me.ThmDralaNor_TextboxExt.BackColor = System.Drawing.Color.Transparent
-        Me.ThmDralaNor_TextboxExt.Borderstyle = 1
+        Me.ThmDralaNor_TextboxExt.Borderstyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.ThmDralaNor_TextboxExt.Location = New System.Drawing.Point(115, 3)
         Me.ThmDralaNor_TextboxExt.MaxLength = 32767
         Me.ThmDralaNor_TextboxExt.Multiline = False

@@ -144,12 +144,12 @@ Public Class DralaNor_TextboxThm
 
 
             If value = LinearGradientMode.None Then
-                Me.ThmDralaNor_TextboxExt.Borderstyle = 2
-                ' Must follow the line above: Borderstyle 2 sets the inner panel to Fixed3D, and
-                ' this line then sets it to None.
+                Me.ThmDralaNor_TextboxExt.Borderstyle = BorderStyle.Fixed3D
+                ' Must follow the line above, which sets the inner panel to Fixed3D; this line then
+                ' sets it to None.
                 Me.ThmDralaNor_TextboxExt.ExtDralaNor_Panel.BorderStyle = BorderStyle.None
             Else
-                Me.ThmDralaNor_TextboxExt.Borderstyle = 1
+                Me.ThmDralaNor_TextboxExt.Borderstyle = BorderStyle.FixedSingle
             End If
 
             Me.Refresh()

@@ -58,7 +58,7 @@ Public Class Dralanor_TextBox
 
     Private Sub Dralanor_TextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Backspace skips every filter, the punctuation filter included.
-        If Not e.KeyChar = Microsoft.VisualBasic.ChrW(8) Then ' don’t filter backspace !
+        If Not e.KeyChar = ChrW(Keys.Back) Then ' don’t filter backspace !
             If strDataType IsNot Nothing Then
                 Select Case strDataType.ToLower()
                     Case "decimal"
